@@ -18,7 +18,7 @@ Module Drawing
         ' gives that combo's tile for each of the 11 rows.
         For X = X1 To X2
             For Y = Y1 To Y2
-                CurrCombo = ComboTable(RomData(X, Screen), Y)
+                CurrCombo = Combo.ComboTable(RomData(X, Screen), Y)
                 ' Bits 0-2 give the tile's column and bits 3-5 its row in a tile sheet 8 tiles
                 ' wide. For example, combo &H1B gives column 3 and row (&H18 * TileSize) \ 8 = 3
                 ' rows down. Higher bits are ignored.
@@ -47,7 +47,7 @@ Module Drawing
         Target.Width = TileSize
         For X = 0 To 15
             For Y = 0 To 10
-                CurrCombo = ComboTable(RomData(X, Screen), Y)
+                CurrCombo = Combo.ComboTable(RomData(X, Screen), Y)
                 XPos = (CurrCombo And 7) * TileSize
                 YPos = ((CurrCombo And &H38) * TileSize) \ 8
                 [Select].X = XPos
@@ -75,7 +75,7 @@ Module Drawing
             For Y = Y1 To Y2
                 WhichTable = Y \ 11
                 WhichComboInTable = Y Mod 11
-                CurrCombo = ComboTable(frmLayout.Categories(WhichTable * 32 + X), WhichComboInTable)
+                CurrCombo = Combo.ComboTable(frmLayout.Categories(WhichTable * 32 + X), WhichComboInTable)
                 XPos = (CurrCombo And 7) * TileSize
                 YPos = ((CurrCombo And &H38) * TileSize) \ 8
                 SelectArea.X = XPos
@@ -100,7 +100,7 @@ Module Drawing
         TargetRect = SourceRect
         TargetRect.X = XBase
         For Y = 0 To 10
-            CurrCombo = ComboTable(ComboNo, Y)
+            CurrCombo = Combo.ComboTable(ComboNo, Y)
             XPos = (CurrCombo And 7) * TileSize
             YPos = ((CurrCombo And &H38) * TileSize) \ 8
             SourceRect.X = XPos
@@ -126,7 +126,7 @@ Module Drawing
         Target.Width = TileSize
         For X = 0 To 15
             For Y = 0 To 1
-                CurrCombo = ComboTable(RomData(X, Screen), Y)
+                CurrCombo = Combo.ComboTable(RomData(X, Screen), Y)
                 XPos = (CurrCombo And 7) * TileSize
                 YPos = ((CurrCombo And &H38) * TileSize) \ 8
                 [Select].X = XPos
@@ -138,7 +138,7 @@ Module Drawing
         Next
         For X = 0 To 15
             For Y = 9 To 10
-                CurrCombo = ComboTable(RomData(X, Screen), Y)
+                CurrCombo = Combo.ComboTable(RomData(X, Screen), Y)
                 XPos = (CurrCombo And 7) * TileSize
                 YPos = ((CurrCombo And &H38) * TileSize) \ 8
                 [Select].X = XPos
@@ -150,7 +150,7 @@ Module Drawing
         Next
         For X = 0 To 1
             For Y = 0 To 10
-                CurrCombo = ComboTable(RomData(X, Screen), Y)
+                CurrCombo = Combo.ComboTable(RomData(X, Screen), Y)
                 XPos = (CurrCombo And 7) * TileSize
                 YPos = ((CurrCombo And &H38) * TileSize) \ 8
                 [Select].X = XPos
@@ -162,7 +162,7 @@ Module Drawing
         Next
         For X = 14 To 15
             For Y = 0 To 10
-                CurrCombo = ComboTable(RomData(X, Screen), Y)
+                CurrCombo = Combo.ComboTable(RomData(X, Screen), Y)
                 XPos = (CurrCombo And 7) * TileSize
                 YPos = ((CurrCombo And &H38) * TileSize) \ 8
                 [Select].X = XPos
@@ -174,7 +174,7 @@ Module Drawing
         Next
         For X = 2 To 13
             For Y = 2 To 8
-                CurrCombo = ComboTable(RomData(X, Screen), Y)
+                CurrCombo = Combo.ComboTable(RomData(X, Screen), Y)
                 XPos = (CurrCombo And 7) * TileSize
                 YPos = ((CurrCombo And &H38) * TileSize) \ 8
                 [Select].X = XPos
@@ -199,7 +199,7 @@ Module Drawing
         Target.Width = TileSize
         For X = 0 To 15
             For Y = 0 To 1
-                CurrCombo = ComboTable(RomData(X, Screen), Y)
+                CurrCombo = Combo.ComboTable(RomData(X, Screen), Y)
                 XPos = (CurrCombo And 7) * TileSize
                 YPos = ((CurrCombo And &H38) * TileSize) \ 8
                 [Select].X = XPos
@@ -211,7 +211,7 @@ Module Drawing
         Next
         For X = 0 To 15
             For Y = 9 To 10
-                CurrCombo = ComboTable(RomData(X, Screen), Y)
+                CurrCombo = Combo.ComboTable(RomData(X, Screen), Y)
                 XPos = (CurrCombo And 7) * TileSize
                 YPos = ((CurrCombo And &H38) * TileSize) \ 8
                 [Select].X = XPos
@@ -223,7 +223,7 @@ Module Drawing
         Next
         For X = 0 To 1
             For Y = 0 To 10
-                CurrCombo = ComboTable(RomData(X, Screen), Y)
+                CurrCombo = Combo.ComboTable(RomData(X, Screen), Y)
                 XPos = (CurrCombo And 7) * TileSize
                 YPos = ((CurrCombo And &H38) * TileSize) \ 8
                 [Select].X = XPos
@@ -235,7 +235,7 @@ Module Drawing
         Next
         For X = 14 To 15
             For Y = 0 To 10
-                CurrCombo = ComboTable(RomData(X, Screen), Y)
+                CurrCombo = Combo.ComboTable(RomData(X, Screen), Y)
                 XPos = (CurrCombo And 7) * TileSize
                 YPos = ((CurrCombo And &H38) * TileSize) \ 8
                 [Select].X = XPos
@@ -247,7 +247,7 @@ Module Drawing
         Next
         For X = 2 To 13
             For Y = 2 To 8
-                CurrCombo = ComboTable(RomData(X, Screen), Y)
+                CurrCombo = Combo.ComboTable(RomData(X, Screen), Y)
                 XPos = (CurrCombo And 7) * TileSize
                 YPos = ((CurrCombo And &H38) * TileSize) \ 8
                 [Select].X = XPos

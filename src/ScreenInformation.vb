@@ -284,8 +284,8 @@ Public Structure Screen
     Public Shared Function UnusedLayouts() As String
         Dim Unused(123) As Boolean
         For n As Integer = 0 To &H7F
-            ' Mod &H80 drops the UseEnemyList flag. Layouts from &H7B up are never marked.
-            If (LayoutIndex(n) Mod &H80) < &H7B Then
+            ' Mod &H80 drops the UseEnemyList flag. Layouts above &H7B do not exist.
+            If (LayoutIndex(n) Mod &H80) <= &H7B Then
                 Unused(LayoutIndex(n) Mod &H80) = True
             End If
         Next

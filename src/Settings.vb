@@ -33,6 +33,8 @@ Public Class Settings
     ''' Copies the live combo table to text, so edits made through ComboTable are saved.
     ''' </summary>
     Private Sub Prepare_For_Serialize()
+        ' Reset, Clear and Paste Table give the layout editor a new table, which is the one to keep.
+        If Not Combo.CombosSaved Then _ComboTable = frmLayout.Categories
         strComboTable = _ComboTable.ToString
     End Sub
 
