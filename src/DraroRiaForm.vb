@@ -30,11 +30,11 @@ Public Class DraroRiaForm
     ''' </summary>
     Private Sheets() As Image
 
-    Private LayoutEditor As frmLayout
-    Private TextEditor As GameText
-    Private ShopEditor As Shops
-    Private WithEvents LevelEditor As LevelNumber
-    Private WithEvents MapWindow As frmShowMap
+    Friend LayoutEditor As frmLayout
+    Friend TextEditor As GameText
+    Friend ShopEditor As Shops
+    Friend WithEvents LevelEditor As LevelNumber
+    Friend WithEvents MapWindow As frmShowMap
 
     <STAThread()> Public Shared Sub Main()
         MainForm = New DraroRiaForm
