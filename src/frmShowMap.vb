@@ -24,7 +24,7 @@ Public Class frmShowMap
             ' JPEG, high quality JPEG.
             If cdgSave.FilterIndex = 1 Then
                 'bmp
-                picMap.Image.Save(cdgSave.FileName)
+                picMap.Image.Save(cdgSave.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
             ElseIf cdgSave.FilterIndex = 2 Then
                 'low quality jpg
 

@@ -67,6 +67,15 @@ Module TestRom
     End Sub
 
     ''' <summary>
+    ''' Clicks the button with this text in a window, as in a file dialog.
+    ''' </summary>
+    Sub Press(ByVal Window As Control, ByVal Text As String)
+        For Each Child As Control In Window.Controls
+            If TypeOf Child Is Button AndAlso Child.Text = Text Then CType(Child, Button).PerformClick() Else Press(Child, Text)
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Raises a mouse event (OnMouseDown, OnMouseMove, OnMouseUp) on a control as a user would.
     ''' </summary>
     Sub Mouse(ByVal Target As Control, ByVal RaiseMethod As String, ByVal Button As MouseButtons, ByVal X As Integer, ByVal Y As Integer)
