@@ -280,7 +280,7 @@ Public Class frmLayout
 
         clipdata = Clipboard.GetDataObject
 
-        If clipdata.GetDataPresent(DataFormats.Text) Then
+        If clipdata IsNot Nothing AndAlso clipdata.GetDataPresent(DataFormats.Text) Then
             Dim data As String = CType(clipdata.GetData(DataFormats.Text), String)
 
             ' attempt to set the category
@@ -304,8 +304,8 @@ Public Class frmLayout
         clipdata = Clipboard.GetDataObject
 
         ' The menu item is enabled for any text on the clipboard. Whether the text is valid is
-        ' only checked when pasting.
-        If clipdata.GetDataPresent(DataFormats.Text) Then
+        ' only checked when pasting. Mono gives Nothing for an empty clipboard.
+        If clipdata IsNot Nothing AndAlso clipdata.GetDataPresent(DataFormats.Text) Then
             cmnComboPasteTable.Enabled = True
         Else
             cmnComboPasteTable.Enabled = False

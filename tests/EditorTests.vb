@@ -63,9 +63,15 @@ Public Class EditorTests
         Editor.cmnComboPaste.PerformClick()
         Assert.Equal(5, frmLayout.Categories(0))
 
+        ' Paste Combo Table is offered only while the clipboard holds text.
+        Clipboard.Clear()
+        Raise(Editor.cmnCombo, "OnPopup", EventArgs.Empty)
+        Assert.False(Editor.cmnComboPasteTable.Enabled)
         Editor.cmnComboCopytable.PerformClick()
         Dim Copied As String = frmLayout.Categories.ToString
         Assert.Equal(Copied, Clipboard.GetText())
+        Raise(Editor.cmnCombo, "OnPopup", EventArgs.Empty)
+        Assert.True(Editor.cmnComboPasteTable.Enabled)
         Clipboard.SetDataObject("not a combo table")
         Dim Told As Boolean = False
         AnswerNextDialog(Sub(f)
