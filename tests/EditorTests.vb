@@ -149,9 +149,11 @@ Public Class EditorTests
         Assert.Equal(SquareColor(Form.picSheetBrown.Image, Combo.ComboTable(OverworldData.RomData(0, 35), 0)), Map.GetPixel(3 * 256, 2 * 176))
         Assert.Equal(SquareColor(Form.picSheetGrey.Image, Combo.ComboTable(OverworldData.RomData(2, 35), 2)), Map.GetPixel(3 * 256 + 32, 2 * 176 + 32))
 
-        ' A bitmap starts with "BM", a JPEG with &HFF &HD8.
+        ' A bitmap starts with "BM", a JPEG with &HFF &HD8. The folder is new, so the dialog lists
+        ' nothing.
+        Dim Folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString())).FullName
         For Each Kind As Integer In New Integer() {1, 2}
-            Dim Saved As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & If(Kind = 1, ".bmp", ".jpg"))
+            Dim Saved As String = IO.Path.Combine(Folder, "map" & If(Kind = 1, ".bmp", ".jpg"))
             Form.MapWindow.cdgSave.FileName = Saved
             Form.MapWindow.cdgSave.FilterIndex = Kind
             AnswerNextDialog(Sub(f) Press(f, "Save"))

@@ -50,18 +50,22 @@ Module TestRom
     End Function
 
     ''' <summary>
-    ''' Hands the next modal window (a message box, say) to Answer, which closes it.
+    ''' Hands the next modal window (a message box, say) to Answer, which closes it; a window that
+    ''' is still open at the next tick, as a file dialog may be, is answered again.
     ''' </summary>
     Sub AnswerNextDialog(ByVal Answer As Action(Of Form))
         Dim Tick As New Timer With {.Interval = 50}
+        Dim Answered As Form = Nothing
         AddHandler Tick.Tick, Sub()
-                                  For Each f As Form In Application.OpenForms
-                                      If f.Modal Then
-                                          Tick.Stop()
-                                          Answer(f)
-                                          Exit For
-                                      End If
-                                  Next
+                                  If Answered Is Nothing Then
+                                      For Each f As Form In Application.OpenForms
+                                          If f.Modal Then Answered = f
+                                      Next
+                                  ElseIf Not (Answered.Visible And Answered.Modal) Then
+                                      Tick.Stop()
+                                      Return
+                                  End If
+                                  If Answered IsNot Nothing Then Answer(Answered)
                               End Sub
         Tick.Start()
     End Sub
