@@ -2,7 +2,8 @@ Public Class EditorTests
 
     <Fact>
     Public Sub LayoutEditor_PaintsAndFillsStrips_AndTheMainWindowFollows()
-        Dim Form As DraroRiaForm = StartMainForm(MakeRom())
+        Dim Rom As String = MakeRom()
+        Dim Form As DraroRiaForm = StartMainForm(Rom)
         Form.SelectScreen(35)
         Raise(Form.tbEdit, "OnButtonClick", New ToolBarButtonClickEventArgs(Form.tbbSendToLayout))
         Dim Editor As frmLayout = Form.LayoutEditor
@@ -26,6 +27,9 @@ Public Class EditorTests
         For c As Integer = 0 To 15
             Assert.Equal(OverworldData.RomData(0, 35), OverworldData.RomData(c, 35))
         Next
+        ' Opened again, the ROM's own layout is shown.
+        Form.OpenRom(Rom)
+        Assert.Equal(SquareColor(Editor.TileSourceLarge.Image, Combo.ComboTable(OverworldData.RomData(3, 35), 0)), CType(Editor.picLayout.Image, Bitmap).GetPixel(3 * 16, 0))
     End Sub
 
     <Fact>
