@@ -36,7 +36,7 @@ Public Class ComboForm
         Return PickedCombo
     End Function
 
-    Private Sub picCombos_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picCombos.MouseDown
+    Private Sub picCombos_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picCombos.MouseUp
         PickedCombo = e.X \ 8 + (e.Y \ 90) * 32
         DialogResult = DialogResult.OK
     End Sub

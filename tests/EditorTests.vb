@@ -55,7 +55,7 @@ Public Class EditorTests
         frmLayout.Categories = New ComboTable(ComboTable.PredefinedComboSet.Linear)
 
         ' Modify slot 0 through the picker: combo 200 is row 6, column 8 there.
-        AnswerNextDialog(Sub(f) Mouse(CType(f, ComboForm).picCombos, "OnMouseDown", MouseButtons.Left, 8 * 8 + 2, 6 * 90 + 2))
+        AnswerNextDialog(Sub(f) Mouse(CType(f, ComboForm).picCombos, "OnMouseUp", MouseButtons.Left, 8 * 8 + 2, 6 * 90 + 2))
         Editor.cmnComboModify.PerformClick()
         Assert.Equal(200, frmLayout.Categories(0))
         Assert.False(Combo.CombosSaved)
