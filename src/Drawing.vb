@@ -294,6 +294,9 @@ Module Drawing
             GMap.FillRectangle(Palette(ToDraw.BorderColor), 1 + ((X Mod 16) * 8), 1 + ((X \ 16) * 8), 7, 7)
             GMap.FillRectangle(Palette(ToDraw.InsideColor), 1 + ((X Mod 16) * 8) + 2, 1 + ((X \ 16) * 8) + 2, 3, 3)
         Next
+        For X = 0 To 3
+            Palette(X).Dispose()
+        Next
         If ToRefresh IsNot Nothing Then ToRefresh.Refresh()
     End Sub
 
@@ -306,6 +309,8 @@ Module Drawing
         Dim FillBrush As New SolidBrush(GetColor(Screen.InsideColor))
         GMap.FillRectangle(OutlineBrush, 1 + ((Screen.ScreenIndex Mod 16) * 8), 1 + ((Screen.ScreenIndex \ 16) * 8), 7, 7)
         GMap.FillRectangle(FillBrush, 1 + ((Screen.ScreenIndex Mod 16) * 8) + 2, 1 + ((Screen.ScreenIndex \ 16) * 8) + 2, 3, 3)
+        OutlineBrush.Dispose()
+        FillBrush.Dispose()
         If ToRefresh IsNot Nothing Then ToRefresh.Refresh()
     End Sub
 

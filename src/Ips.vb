@@ -46,6 +46,13 @@ Public Class Ips
                 ' Two-byte records seperately
                 recordLength = ipsStream.ReadByte() * 256 + ipsStream.ReadByte()
 
+                ' A zero length starts a run record: a 2-byte count, then the one byte it repeats.
+                Dim runByte As Integer = -1
+                If recordLength = 0 Then
+                    recordLength = ipsStream.ReadByte() * 256 + ipsStream.ReadByte()
+                    runByte = ipsStream.ReadByte()
+                End If
+
                 ' The buffer is reused across records and grows only when a record is bigger, to
                 ' at least double its size; a 100-byte buffer and a 150-byte record give 200.
                 If (copyBuffer Is Nothing) OrElse (copyBuffer.Length < recordLength) Then
@@ -61,8 +68,20 @@ Public Class Ips
                 End If
 
                 ' Only the first recordLength bytes are written, so bytes left over from earlier,
-                ' longer records do no harm.
-                ipsStream.Read(copyBuffer, 0, recordLength)
+                ' longer records do no harm. Read may return fewer bytes than asked, so it is
+                ' called until the record is whole; a stream that ends first ends up below.
+                If runByte = -1 Then
+                    Dim copied As Integer = 0
+                    While copied < recordLength
+                        Dim count As Integer = ipsStream.Read(copyBuffer, copied, recordLength - copied)
+                        If count = 0 Then Throw New EndOfStreamException()
+                        copied += count
+                    End While
+                Else
+                    For n As Integer = 0 To recordLength - 1
+                        copyBuffer(n) = CByte(runByte)
+                    Next n
+                End If
                 ' Each record seeks to an absolute offset, so dest must be seekable.
                 dest.Seek(recordStartOffset, SeekOrigin.Begin)
                 dest.Write(copyBuffer, 0, recordLength)
@@ -145,6 +164,8 @@ Public Class Ips
                         ' data, so only Length bytes are copied.
                         output.Write(contextStream.GetBuffer(), 0, CInt(contextStream.Length))
                         state = createState.searchingForMatch
+                        ' A run cut at 65000 bytes goes on in a new record from this same byte.
+                        If dataByte <> originalData Then Continue While
 
                     End If
                 Else
@@ -159,6 +180,13 @@ Public Class Ips
             originalData = original.ReadByte()
 
         End While
+
+        ' A run still open when both streams end is written out as well.
+        If state = createState.scanningMatch Then
+            output.WriteByte(CByte((contextStream.Length \ 256) Mod 256))
+            output.WriteByte(CByte(contextStream.Length Mod 256))
+            output.Write(contextStream.GetBuffer(), 0, CInt(contextStream.Length))
+        End If
 
         ' ApplyIps reads records until it reaches this marker.
         output.Write(New Byte() {AscW("E"c), AscW("O"c), AscW("F"c)}, 0, 3)

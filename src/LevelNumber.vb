@@ -62,10 +62,10 @@ Public Class LevelNumber
 
     Default Public Property LevelNumber(ByVal Slot As Integer, ByVal Quest As Integer) As Byte
         Get
-            Return CByte(txtLevel(Slot, Quest).Text)
+            Return CByte(txtLevel(Quest, Slot).Text)
         End Get
         Set(ByVal Value As Byte)
-            txtLevel(Slot, Quest).Text = CStr(Value)
+            txtLevel(Quest, Slot).Text = CStr(Value)
         End Set
     End Property
 

@@ -120,7 +120,7 @@ Module OverworldData
         Next i
 
         For i = 0 To 5
-            lngHashval += StairScreens(i) * (i * 3)
+            lngHashval += StairScreens(i) * ((i * 3) + 1)
             lngHashval += StairX(i) * ((i * 2) + 3)
             lngHashval += LadderScreens(i) * (i + 1)
         Next i
@@ -256,7 +256,7 @@ Module OverworldData
                 ' Codes 38 and 41 also fall in the 38 to 41 range below, so they get both the
                 ' pushable flag and the secret entrance flag.
                 If Combo.ComboTable(i, j) = 38 OrElse Combo.ComboTable(i, j) = 41 Then
-                    _ComboDetails(i) = ComboProperties.PushableRockOrGrave
+                    _ComboDetails(i) = _ComboDetails(i) Or ComboProperties.PushableRockOrGrave
                 End If
                 ' The three ranges do not overlap, so each column adds at most one of these flags,
                 ' and flags from all 11 columns accumulate with Or.

@@ -20,6 +20,7 @@ Public Class QuikHelp
         g = lblHelp.CreateGraphics
         ' Sizes the label to the wrapped text so the scrolling panel can show all of it.
         lblHelp.Height = g.MeasureString(lblHelp.Text, lblHelp.Font, lblHelp.Width - 8).Height
+        g.Dispose()
         Me.Show()
     End Sub
 

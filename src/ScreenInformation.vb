@@ -472,6 +472,8 @@ Public Structure Screen
     ''' or grave combo counts, and only while the secret is enabled.
     ''' </summary>
     Public Function HasHiddenStaircase(ByVal Quest As Integer) As Boolean
+        Dim Landscape As Integer = Me.Landscape
+        If Quest = 2 Then Landscape = SecondQuestLandscape()
         If Quest = 1 AndAlso OverworldData.RecorderScreen(0) = _INDEX Then Return True
         If Quest = 2 Then
             For n As Integer = 1 To &HA

@@ -127,6 +127,7 @@ Public Class frmLayout
     Public Sub FillComboSelector()
         Dim g As Graphics
         g = picCombos.CreateGraphics
+        g.Dispose()
 
         Drawing.DrawCombos(8, TileSourceSmall.Image, _
             GComboSelectorBitmap, 0, 0, 31, 87)
@@ -323,9 +324,9 @@ Public Class frmLayout
             OverworldData.RomData(i, currentLayoutIndex) = CByte(fillCombo)
         Next
 
-        ' A full redraw is needed because all 16 strips changed. Unlike painting, this does not
-        ' call NotifyLayoutChange.
+        ' A full redraw is needed because all 16 strips changed.
         ShowLayout(currentLayoutIndex)
+        DraroRiaForm.MainForm.NotifyLayoutChange(currentLayoutIndex)
     End Sub
 
     Private Sub cmnLandscapeSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnLandscapeSelect.Click
@@ -343,6 +344,7 @@ Public Class frmLayout
         Next
 
         ShowLayout(currentLayoutIndex)
+        DraroRiaForm.MainForm.NotifyLayoutChange(currentLayoutIndex)
     End Sub
 
 #End Region

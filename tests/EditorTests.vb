@@ -141,6 +141,10 @@ Public Class EditorTests
         Assert.Equal("Level 7 [" & Data(&H1817F + 10) & "]", Form.cboCave.Items(1))
         Form.SaveRom()
         Assert.Equal(7, IO.File.ReadAllBytes(Rom)(&H19417 + 40))
+        ' The editor's default property takes the slot, then the quest row.
+        Form.LevelEditor(2, 1) = 6
+        Assert.Equal("6", Form.LevelEditor.txtLevel12.Text)
+        Assert.Equal(6, Form.LevelEditor(2, 1))
     End Sub
 
     <Fact>
@@ -189,6 +193,27 @@ Public Class EditorTests
         Form.ApplyPatch(Patch)
         Assert.Equal("Apply IPS Patch", Title)
         Assert.Equal(IO.File.ReadAllBytes(Edited), IO.File.ReadAllBytes(Original))
+
+        ' A run of 65002 bytes, longer than one record, that lasts to the end of the file.
+        Dim Changed() As Byte = IO.File.ReadAllBytes(Original)
+        For i As Integer = Changed.Length - 65002 To Changed.Length - 1
+            Changed(i) = Changed(i) Xor 1
+        Next
+        IO.File.WriteAllBytes(Original, Changed)
+        Form.CreatePatch(Edited, Patch)
+        Dim Patched As New IO.MemoryStream(IO.File.ReadAllBytes(Edited))
+        Ips.ApplyIps(New IO.MemoryStream(IO.File.ReadAllBytes(Patch)), Patched)
+        Assert.Equal(Changed, Patched.ToArray())
+
+        ' A zero length starts a run record: a 2-byte count and the byte it repeats.
+        Patched = New IO.MemoryStream(New Byte(63) {})
+        Ips.ApplyIps(New IO.MemoryStream(New Byte() {&H50, &H41, &H54, &H43, &H48, 0, 0, 16, 0, 0, 0, 5, &HAB, 0, 0, 32, 0, 1, &HCD, &H45, &H4F, &H46}), Patched)
+        Dim Expected(63) As Byte
+        For i As Integer = 16 To 20
+            Expected(i) = &HAB
+        Next
+        Expected(32) = &HCD
+        Assert.Equal(Expected, Patched.ToArray())
     End Sub
 
     <Fact>

@@ -60,6 +60,17 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub OpenRom_ComboFlagsGatherEveryRow()
+        ' Combo 5 holds an entrance (12) in row 7 and a pushable rock (38) in row 10.
+        Dim Data() As Byte = MakeRomImage()
+        Data(89064 + 5 * 11 + 10) = 38
+        Dim Rom As String = MakeRom()
+        IO.File.WriteAllBytes(Rom, Data)
+        StartMainForm(Rom)
+        Assert.Equal(OverworldData.ComboProperties.Enterance Or OverworldData.ComboProperties.SecretEnterance Or OverworldData.ComboProperties.PushableRockOrGrave, OverworldData.ComboDetails(5))
+    End Sub
+
+    <Fact>
     Public Sub ConfirmDiscard_AsksOnlyAfterAChange_AndYesSaves()
         Dim Rom As String = MakeRom()
         Dim Form As DraroRiaForm = StartMainForm(Rom)

@@ -73,9 +73,9 @@ Public Class MainMenu
 
 #End Region
 
-    <DllImport("uxtheme.dll", EntryPoint:="IsAppThemed", CallingConvention:=CallingConvention.Cdecl)> Public Shared Function IsAppThemed() As Boolean
+    <DllImport("uxtheme.dll", EntryPoint:="IsAppThemed", CallingConvention:=CallingConvention.StdCall)> Public Shared Function IsAppThemed() As Boolean
     End Function
-    <DllImport("user32.dll", EntryPoint:="GetSysColor", CallingConvention:=CallingConvention.Cdecl)> Private Shared Function GetSysColor(ByVal index As Integer) As Integer
+    <DllImport("user32.dll", EntryPoint:="GetSysColor", CallingConvention:=CallingConvention.StdCall)> Private Shared Function GetSysColor(ByVal index As Integer) As Integer
     End Function
 
     ''' <summary>
@@ -249,7 +249,7 @@ Public Class MainMenu
 
 #Region " Highlight "
     '*** highlight properties
-    <Category("Highlight"), Description("How being highlighted effects the appearance of icons."), DefaultValue(GetType(MMIconEffect), "IconShadow")> _
+    <Category("Highlight"), Description("How being highlighted effects the appearance of icons."), DefaultValue(GetType(MMIconEffect), "Shadow")> _
     Public Property hlIconEffect() As MMIconEffect
         Get
             Return _HLIconEffect
@@ -482,7 +482,7 @@ Public Class MainMenu
     Private Function ShouldSerializeFont() As Boolean
         Return Not _Font.Equals(SystemInformation.MenuFont)
     End Function
-    Private Function ShouldSerializeHighLightFont() As Boolean
+    Private Function ShouldSerializehlFont() As Boolean
         Return Not _HLFont.Equals(SystemInformation.MenuFont)
     End Function
     Private Sub ResetFont()
