@@ -170,9 +170,8 @@ Module OverworldData
             .Seek(87080, IO.SeekOrigin.Begin)
             .Read(_LAYOUTDATA, 0, _LAYOUTDATA.Length)
 
-            ' Most Offsets values sit one above the stream position, hence the - 1. The literal
-            ' seeks in this method already use the lowered value, and SaveQuestData writes to the
-            ' same positions, so both methods must change together.
+            ' Most Offsets values sit one above the stream position, hence the - 1. SaveQuestData
+            ' writes to the same positions, so both methods must change together.
             .Seek(Offsets.StairStart - 1, IO.SeekOrigin.Begin)
             .Read(StairScreens, 0, 6)
 
@@ -182,7 +181,7 @@ Module OverworldData
             .Seek(Offsets.Ladderstart - 1, IO.SeekOrigin.Begin)
             .Read(LadderScreens, 0, 6)
 
-            .Seek(126838, IO.SeekOrigin.Begin)
+            .Seek(WhistleOffset - 1, IO.SeekOrigin.Begin)
             .Read(WhistleScreens, 0, 11)
 
             .Seek(Offsets.ShopItemsStart - 1, IO.SeekOrigin.Begin)
@@ -214,7 +213,7 @@ Module OverworldData
             .Seek(Offsets.FileLinkStartScreen - 1, IO.SeekOrigin.Begin)
             LinkStartScreen = .ReadByte
 
-            .Seek(103224, IO.SeekOrigin.Begin)
+            .Seek(Offsets.FileLinkStartY - 1, IO.SeekOrigin.Begin)
             LinkStartY = .ReadByte
 
             .Seek(Offsets.TextStart - 1, IO.SeekOrigin.Begin)
@@ -226,13 +225,13 @@ Module OverworldData
             .Seek(Offsets.CaveReplaceWithStart - 1, IO.SeekOrigin.Begin)
             .Read(aReplacedWith, 0, aReplacedWith.Length)
 
-            .Seek(98636, IO.SeekOrigin.Begin)
+            .Seek(Offsets.ScreenReplace1Location - 1, IO.SeekOrigin.Begin)
             ScreenReplace1 = .ReadByte
 
-            .Seek(98641, IO.SeekOrigin.Begin)
+            .Seek(Offsets.ScreenReplace2Location - 1, IO.SeekOrigin.Begin)
             ScreenReplace2 = .ReadByte
 
-            .Seek(98646, IO.SeekOrigin.Begin)
+            .Seek(Offsets.ScreenReplace3Location - 1, IO.SeekOrigin.Begin)
             ScreenReplace3 = .ReadByte
 
             .Seek(Offsets.RedPotionLocation - 1, IO.SeekOrigin.Begin)
@@ -296,7 +295,7 @@ Module OverworldData
             .Seek(Offsets.Ladderstart - 1, IO.SeekOrigin.Begin)
             .Write(LadderScreens, 0, 6)
 
-            .Seek(126838, IO.SeekOrigin.Begin)
+            .Seek(WhistleOffset - 1, IO.SeekOrigin.Begin)
             .Write(WhistleScreens, 0, 11)
 
             .Seek(Offsets.ShopItemsStart - 1, IO.SeekOrigin.Begin)
