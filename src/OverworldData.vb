@@ -133,13 +133,13 @@ Module OverworldData
         ' 0x8D77.
         lngHashval = lngHashval Xor (LinkStartScreen + (LinkStartY * &H100L))
 
-        Dim md5 As SHA1 = SHA1.Create
+        Dim hasher As SHA1 = SHA1.Create
 
-        bytHash = md5.ComputeHash(_LAYOUTDATA)
-        lngHashval = lngHashval Xor bytHash(0) Xor bytHash(1 << 0) Xor bytHash(2 << 0)
+        bytHash = hasher.ComputeHash(_LAYOUTDATA)
+        lngHashval = lngHashval Xor bytHash(0) Xor bytHash(1) Xor bytHash(2)
 
-        bytHash = md5.ComputeHash(GameText)
-        lngHashval = lngHashval Xor bytHash(3) Xor bytHash(4 << 0) Xor bytHash(5 << 0)
+        bytHash = hasher.ComputeHash(GameText)
+        lngHashval = lngHashval Xor bytHash(3) Xor bytHash(4) Xor bytHash(5)
 
         Return lngHashval.ToString
     End Function
