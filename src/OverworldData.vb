@@ -549,18 +549,18 @@ Module OverworldData
         Dim s As String = ""
 
         Dim value As Integer
-        Dim j As Boolean
-        Dim i As Boolean
-        Dim k As Boolean
+        Dim endMark As Boolean
+        Dim blankLine As Boolean
+        Dim lineBreak As Boolean
 
         ' Each byte keeps a character code in its low 6 bits. Bit 7 adds a line break after it,
         ' bit 6 adds a blank line, and both together end the string. Example: 0x8A gives "A" and a
         ' newline, while 0xCA gives "A" and stops.
         For y As Integer = Start To Start + Length - 1
             value = GameText(y) And &H3FS
-            k = (GameText(y) And &H80S) = &H80S
-            i = (GameText(y) And &H40S) = &H40S
-            j = (GameText(y) And &HC0S) = &HC0S
+            lineBreak = (GameText(y) And &H80S) = &H80S
+            blankLine = (GameText(y) And &H40S) = &H40S
+            endMark = (GameText(y) And &HC0S) = &HC0S
             If value > 9 AndAlso value < 36 Then
                 s &= (Chr(value + Asc("A") - 10))
 
@@ -594,12 +594,12 @@ Module OverworldData
 
             ' Test for the end mark (both top bits) before bit 7 alone, because an end byte also
             ' has bit 7 set. The end character has already been appended when this returns.
-            If j Then '-cause the next & last char belongs to the next line too....
+            If endMark Then '-cause the next & last char belongs to the next line too....
                 Return s
             End If
-            If k Then
+            If lineBreak Then
                 s &= Environment.NewLine
-            ElseIf i Then
+            ElseIf blankLine Then
                 s &= Environment.NewLine & Environment.NewLine
             End If
         Next
