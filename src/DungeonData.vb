@@ -10,8 +10,8 @@ Module DungeonData
 
     Sub ReadData(ByVal Stream As System.IO.FileStream)
         Dim X As Integer, Y As Integer
-        For Y = 0 To 1
-            For X = 0 To 8
+        For Y = 0 To QuestMax
+            For X = 0 To LevelMax
                 ' Quest 0, level 0 reads &H19417 + 40 = &H1943F.
                 Stream.Seek(LevelOffsets(Y, X) + LevelNumberLocation(Y), IO.SeekOrigin.Begin)
                 ' ReadByte returns -1 past end of file, and CByte then throws OverflowException.
@@ -22,8 +22,8 @@ Module DungeonData
 
     Sub SaveData(ByVal Stream As System.IO.FileStream)
         Dim X As Integer, Y As Integer
-        For Y = 0 To 1
-            For X = 0 To 8
+        For Y = 0 To QuestMax
+            For X = 0 To LevelMax
                 Stream.Seek(LevelOffsets(Y, X) + LevelNumberLocation(Y), IO.SeekOrigin.Begin)
                 Stream.WriteByte(LevelNumbers(X, Y))
             Next
@@ -42,8 +42,8 @@ Module DungeonData
 
     Function CreateDataHash() As String
         Dim Total As Long = 0, Q As Integer, L As Integer, Current As Long
-        For Q = 0 To 1
-            For L = 0 To 8
+        For Q = 0 To QuestMax
+            For L = 0 To LevelMax
                 ' Current carries over between quests. The second quest's term therefore also
                 ' includes the first quest's values, scaled by 4^9.
                 Current = Current * 4 + LevelNumber(L, Q + 1)
