@@ -154,20 +154,16 @@ Public Class Ips
                 If dataByte = originalData OrElse _
                    contextStream.Length >= 65000 Then
 
-                    If True Then
-
-                        ' Lost the match sync,
-                        ' Dump the contextStream into the output
-                        output.WriteByte(CByte((contextStream.Length \ 256) Mod 256))
-                        output.WriteByte(CByte(contextStream.Length Mod 256))
-                        ' GetBuffer returns the whole internal array, which can be longer than the
-                        ' data, so only Length bytes are copied.
-                        output.Write(contextStream.GetBuffer(), 0, CInt(contextStream.Length))
-                        state = createState.searchingForMatch
-                        ' A run cut at 65000 bytes goes on in a new record from this same byte.
-                        If dataByte <> originalData Then Continue While
-
-                    End If
+                    ' Lost the match sync,
+                    ' Dump the contextStream into the output
+                    output.WriteByte(CByte((contextStream.Length \ 256) Mod 256))
+                    output.WriteByte(CByte(contextStream.Length Mod 256))
+                    ' GetBuffer returns the whole internal array, which can be longer than the
+                    ' data, so only Length bytes are copied.
+                    output.Write(contextStream.GetBuffer(), 0, CInt(contextStream.Length))
+                    state = createState.searchingForMatch
+                    ' A run cut at 65000 bytes goes on in a new record from this same byte.
+                    If dataByte <> originalData Then Continue While
                 Else
                     ' Keep scanning
                     contextStream.WriteByte(CByte(dataByte))
