@@ -320,8 +320,7 @@ Public Structure Screen
     End Function
 
     Public Shared Function GetScreen(ByVal Index As Integer) As Screen
-        Dim s As New Screen(Index)
-        Return s
+        Return New Screen(Index)
     End Function
 
     ''' <summary>
