@@ -35,7 +35,7 @@ Public Class Shops
 
 #Region "control events"
 
-    Private Sub Shop_ItemChanged(ByVal Sender As Object, ByVal NewItem As Integer) Handles Shop1.ItemChanged, Shop2.ItemChanged, Shop3.ItemChanged, Shop3.ItemChanged, Shop4.ItemChanged, Shop5.ItemChanged, Shop6.ItemChanged, Shop7.ItemChanged, Shop8.ItemChanged, Shop9.ItemChanged, Shop10.ItemChanged, Shop11.ItemChanged, Shop12.ItemChanged
+    Private Sub Shop_ItemChanged(ByVal Sender As Object, ByVal NewItem As Integer) Handles Shop1.ItemChanged, Shop2.ItemChanged, Shop3.ItemChanged, Shop4.ItemChanged, Shop5.ItemChanged, Shop6.ItemChanged, Shop7.ItemChanged, Shop8.ItemChanged, Shop9.ItemChanged, Shop10.ItemChanged, Shop11.ItemChanged, Shop12.ItemChanged
         Dim shopControl As Shop = CType(Sender, Shop)
         OverworldData.ShopItem(Int32.Parse(shopControl.Tag.ToString())) = CByte(shopControl.SelectedIndex())
     End Sub
